@@ -3,14 +3,14 @@
 ''' </summary>
 Public Class CreateBug
 
-    Shared ReadOnly random As New Random
+    Shared ReadOnly randomNumbers As New Random
 
     Public Sub Create(ByRef newBug As Point, ByVal bug0 As Point, ByVal bug1 As Point, ByVal bug2 As Point, ByVal bug3 As Point, ByVal anchor As Point, ByRef bugZapped As Boolean, ByRef showBug As Boolean)
         ' The X is drawn again while it lies within a bug's width (60 px) of any of the four bugs
         ' or the anchor, so the new bug never starts on top of another one.
         Dim x As Integer
         Do
-            x = random.Next(0, 1024 - 60 + 1)
+            x = randomNumbers.Next(0, 1024 - 60 + 1)
         Loop While Math.Abs(x - bug0.X) < 60 Or Math.Abs(x - bug1.X) < 60 Or Math.Abs(x - bug2.X) < 60 Or Math.Abs(x - bug3.X) < 60 Or Math.Abs(x - anchor.X) < 60
 
         ' The 150 px tall bug starts wholly above the form and falls into view '
