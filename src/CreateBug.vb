@@ -11,7 +11,7 @@ Public Class CreateBug
         Dim x As Integer
         Do
             x = randomNumbers.Next(0, 1024 - 60 + 1)
-        Loop While Math.Abs(x - bug0.X) < 60 Or Math.Abs(x - bug1.X) < 60 Or Math.Abs(x - bug2.X) < 60 Or Math.Abs(x - bug3.X) < 60 Or Math.Abs(x - anchor.X) < 60
+        Loop While {bug0, bug1, bug2, bug3, anchor}.Any(Function(other) Math.Abs(x - other.X) < 60)
 
         ' The 150 px tall bug starts wholly above the form and falls into view '
         newBug = New Point(x, -150)
