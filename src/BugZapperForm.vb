@@ -353,9 +353,10 @@ Public Class BugZapperForm
         End If
 
         ' Show high scores with user name '
-        If enterName = False And playerName <> "" And scorePlacement = 9 Then
-            ' A new high scorer sees the table only after confirming a name. Otherwise the table
-            ' appears at tick 75, after "Game Over".
+        If enterName = False And playerName <> "" And scorePlacement = 9 And frameCounter = 125 Then
+            ' A new high scorer sees the table only after confirming a name, on the first tick
+            ' after it while frameCounter still reads 125. Otherwise the table appears at tick 75,
+            ' after "Game Over".
             showTopScores = True
         ElseIf scorePlacement > 9 Then
             If frameCounter = 75 Then
@@ -413,21 +414,21 @@ Public Class BugZapperForm
         If GameLoopTimer.Enabled = True Then
 
             ' Load images for dudes '
-            dude1 = New Bitmap(Dude1Pics.Images.Item(dude1Frame))
-            ' Red is the sprites' see-through colour. Each paint makes new Bitmap copies, so the
-            ' flips below never alter the ImageList images.
+            dude1 = Dude1Pics.Images.Item(dude1Frame)
+            ' Red is the sprites' see-through colour. Images.Item hands out a new Bitmap copy on
+            ' each call, so the flips below never alter the ImageList images.
             dude1.MakeTransparent(Color.Red)
-            dude2 = New Bitmap(Dude2Pics.Images.Item(dude2Frame))
+            dude2 = Dude2Pics.Images.Item(dude2Frame)
             dude2.MakeTransparent(Color.Red)
 
             ' Load images for bugs '
-            bug(0) = New Bitmap(Bug1Pics.Images.Item(bugFrame(0)))
+            bug(0) = Bug1Pics.Images.Item(bugFrame(0))
             bug(0).MakeTransparent(Color.Red)
-            bug(1) = New Bitmap(Bug1Pics.Images.Item(bugFrame(1)))
+            bug(1) = Bug1Pics.Images.Item(bugFrame(1))
             bug(1).MakeTransparent(Color.Red)
-            bug(2) = New Bitmap(Bug2Pics.Images.Item(bugFrame(2)))
+            bug(2) = Bug2Pics.Images.Item(bugFrame(2))
             bug(2).MakeTransparent(Color.Red)
-            bug(3) = New Bitmap(Bug2Pics.Images.Item(bugFrame(3)))
+            bug(3) = Bug2Pics.Images.Item(bugFrame(3))
             bug(3).MakeTransparent(Color.Red)
 
             ' Fix dude images if necessary '
@@ -440,7 +441,9 @@ Public Class BugZapperForm
             End If
 
             ' Draw the background '
-            e.Graphics.DrawImage(New Bitmap("background.bmp"), 0, 0)
+            Using background As New Bitmap("background.bmp")
+                e.Graphics.DrawImage(background, 0, 0)
+            End Using
 
             ' Draw the dudes '
             e.Graphics.DrawImage(dude1, dudePoint(0))
@@ -454,14 +457,23 @@ Public Class BugZapperForm
                 End If
             Next
 
+            ' The copies are made again on every paint, so each is released once drawn '
+            dude1.Dispose()
+            dude2.Dispose()
+            For j = 0 To 3
+                bug(j).Dispose()
+            Next
+
             ' Draw the baseline '
             Dim basePen As New Pen(Color.DarkGreen, 5)
             e.Graphics.DrawLine(basePen, 0, 765, 1024, 765)
+            basePen.Dispose()
 
             ' Draw number of bugs zapped '
             Dim zappedFont As New Font("Comic Sans MS", 16, FontStyle.Bold)
-            e.Graphics.DrawString("Bugs Zapped:", zappedFont, New SolidBrush(Color.MidnightBlue), 870, 0)
-            e.Graphics.DrawString(numberzapped, zappedFont, New SolidBrush(Color.Firebrick), 930, 30)
+            e.Graphics.DrawString("Bugs Zapped:", zappedFont, Brushes.MidnightBlue, 870, 0)
+            e.Graphics.DrawString(numberzapped, zappedFont, Brushes.Firebrick, 930, 30)
+            zappedFont.Dispose()
 
         End If
 
