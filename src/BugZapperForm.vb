@@ -448,6 +448,9 @@ Public Class BugZapperForm
             ' Draw the dudes '
             e.Graphics.DrawImage(dude1, dudePoint(0))
             e.Graphics.DrawImage(dude2, dudePoint(1))
+            ' The copies are made again on every paint, so each is released once drawn '
+            dude1.Dispose()
+            dude2.Dispose()
 
             ' Draw the bugs '
             Dim j As Integer
@@ -455,12 +458,6 @@ Public Class BugZapperForm
                 If showBug(j) = True Then
                     e.Graphics.DrawImage(bug(j), bugPoint(j))
                 End If
-            Next
-
-            ' The copies are made again on every paint, so each is released once drawn '
-            dude1.Dispose()
-            dude2.Dispose()
-            For j = 0 To 3
                 bug(j).Dispose()
             Next
 
