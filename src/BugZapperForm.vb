@@ -248,33 +248,33 @@ Public Class BugZapperForm
 
         ' Decide which bug will be created next '
         For j = 0 To 3
-            ' Each hidden bug j waits until bug preceding2 has fallen to Y 7 or more, so new bugs
-            ' are staggered. The waits form the cycle 0, 2, 1, 3, 0, which alternates between the
-            ' two players' bugs.
+            ' Each hidden bug j waits until previousBug, the one before it in the cycle 0, 2, 1, 3,
+            ' 0, has fallen to Y 7 or more, so new bugs are staggered and alternate between the two
+            ' players' bugs. The new bug keeps clear of bugBeforePrevious, the one before that.
             If showBug(j) = False Then
-                Dim preceding2 As Integer, preceding1 As Integer
+                Dim previousBug As Integer, bugBeforePrevious As Integer
                 Select Case j
                     Case 0
-                        preceding2 = 3
-                        preceding1 = 1
+                        previousBug = 3
+                        bugBeforePrevious = 1
                         dudeNum = 0
                     Case 1
-                        preceding2 = 2
-                        preceding1 = 0
+                        previousBug = 2
+                        bugBeforePrevious = 0
                         dudeNum = 0
                     Case 2
-                        preceding2 = 0
-                        preceding1 = 3
+                        previousBug = 0
+                        bugBeforePrevious = 3
                         dudeNum = 1
                     Case 3
-                        preceding2 = 1
-                        preceding1 = 2
+                        previousBug = 1
+                        bugBeforePrevious = 2
                         dudeNum = 1
                 End Select
                 ' Create '
-                If bugPoint(preceding2).Y >= 7 Then
+                If bugPoint(previousBug).Y >= 7 Then
                     Dim create As New CreateBug
-                    create.Create(bugPoint(j), bugPoint(0), bugPoint(1), bugPoint(2), bugPoint(3), bugPoint(preceding1), bugZapped(j), showBug(j))
+                    create.Create(bugPoint(j), bugPoint(0), bugPoint(1), bugPoint(2), bugPoint(3), bugPoint(bugBeforePrevious), bugZapped(j), showBug(j))
                 End If
             End If
         Next
