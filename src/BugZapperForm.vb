@@ -159,9 +159,9 @@ Public Class BugZapperForm
         If enterName = True Then
             ' Enter is excluded so the confirming key is not added to the name. The width limit is
             ' applied when painting.
-            If e.KeyChar <> Microsoft.VisualBasic.ChrW(Keys.Back) And e.KeyChar <> Microsoft.VisualBasic.ChrW(Keys.Tab) And e.KeyChar <> Microsoft.VisualBasic.ChrW(Keys.Enter) Then
-                playerName &= CStr(e.KeyChar)
-            ElseIf e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Back) Then
+            If e.KeyChar <> ChrW(Keys.Back) And e.KeyChar <> ChrW(Keys.Tab) And e.KeyChar <> ChrW(Keys.Enter) Then
+                playerName &= e.KeyChar
+            ElseIf e.KeyChar = ChrW(Keys.Back) Then
                 If playerName.Length > 0 Then playerName = playerName.Remove(playerName.Length - 1, 1)
             End If
         End If
@@ -495,7 +495,7 @@ Public Class BugZapperForm
             If enterName = True Then
                 e.Graphics.DrawString("Enter Your Name", New System.Drawing.Font("Kabel Bk BT", 60, FontStyle.Bold), New SolidBrush(Color.Red), 220, 220)
                 e.Graphics.DrawRectangle(New Pen(Color.Maroon, 10), New Rectangle(308, 370, 400, 90))
-                Dim size As New SizeF(e.Graphics.MeasureString(playerName, New System.Drawing.Font("Kabel Bk BT", 50, FontStyle.Bold)))
+                Dim size As SizeF = e.Graphics.MeasureString(playerName, New System.Drawing.Font("Kabel Bk BT", 50, FontStyle.Bold))
                 ' This keeps the name inside the 400 px box. While its width at 50 pt exceeds 400,
                 ' one character is dropped per paint.
                 If size.Width > 400 Then playerName = playerName.Remove(playerName.Length - 1, 1)
